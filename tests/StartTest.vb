@@ -1,0 +1,31 @@
+Imports System.IO
+Imports Xunit
+
+Public Class StartTest
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub LoadLaysOutTheFoldersAndShowsTheFirstPicture()
+        Dim display = Start("a.png", "b.png")
+
+        Assert.True(Directory.Exists(Path.Combine(DataFolder, "Comments")))
+        Assert.True(File.Exists(Path.Combine(DataFolder, "List.dll")))
+        Assert.True(File.Exists(Path.Combine(DataFolder, "Settings.dll")))
+        Assert.Equal(Path.GetFileName(Directory.GetFiles(PicturesFolder)(0)), ShownPicture(display))
+        Assert.Equal(PictureBoxSizeMode.StretchImage, display.PicBox.SizeMode)
+        ' The picture box loads the picture in the background, and shows the logo until then.
+        Dim waited = Stopwatch.StartNew()
+        While display.PicBox.Image Is display.PicBox.InitialImage AndAlso waited.ElapsedMilliseconds < 5000
+            Application.DoEvents()
+        End While
+        Assert.Equal(New Size(64, 48), display.PicBox.Image.Size)
+    End Sub
+
+    <Fact>
+    Public Sub WithNoPicturesTheLogoIsShownCentred()
+        Dim display = Start()
+
+        Assert.Same(display.PicBox.InitialImage, display.PicBox.Image)
+        Assert.Equal(PictureBoxSizeMode.CenterImage, display.PicBox.SizeMode)
+    End Sub
+End Class

@@ -1,6 +1,10 @@
 Imports System.IO
 Imports System.Reflection
 Imports Memory_Box
+Imports Xunit
+
+' The tests share the program's folders and its default forms, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Starts the program's own forms on folders of the test's own: the Pictures and Data folders beside

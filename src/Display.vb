@@ -15,10 +15,11 @@ Public Class Display
         If PickFiles.ShowDialog = Windows.Forms.DialogResult.OK Then
             For Each obj In PickFiles.FileNames
                 Try
-                    ' FName keeps the leading backslash, so "C:\pics\a.jpg" gives "\a.jpg", and
-                    ' PicD & FName joins without adding a separator. If the path has no backslash,
-                    ' Remove throws, and FName keeps its earlier value.
-                    FName = obj.ToString.Remove(0, obj.ToString.LastIndexOf("\"))
+                    ' FName keeps the leading directory separator, so "C:\pics\a.jpg" gives "\a.jpg"
+                    ' (and "/pics/a.jpg" gives "/a.jpg" under Mono), and PicD & FName joins without
+                    ' adding a separator. If the path has no separator, Remove throws, and FName keeps
+                    ' its earlier value.
+                    FName = obj.ToString.Remove(0, obj.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar))
                 Catch ex As Exception
                 End Try
                 Try

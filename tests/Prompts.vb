@@ -39,7 +39,8 @@ Public NotInheritable Class Prompts
             entry.Text = reply
             button = buttons.First(Function(b) b.Text = "OK" OrElse b.Text = "Open")
         End If
-        button.PerformClick()
+        ' Clicked once this tick is over: a click that opens a prompt of its own needs the timer again.
+        dialog.BeginInvoke(New Action(AddressOf button.PerformClick))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

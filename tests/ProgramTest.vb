@@ -40,27 +40,47 @@ Public MustInherit Class ProgramTest
                 picture.Save(Path.Combine(PicturesFolder, name), Imaging.ImageFormat.Png)
             End Using
         Next
+        ' The screen's own pointer stays off the window: only the test moves the pointer over the picture.
+        Cursor.Position = New Point(Screen.PrimaryScreen.Bounds.Right - 1, Screen.PrimaryScreen.Bounds.Bottom - 1)
         Forms.Display.Show()
-        Application.DoEvents()
+        Settle()
         Return Forms.Display
     End Function
 
-    ''' <summary>Lays out a USB mass storage drive the way Linux lists it, for the WMI stand-in.</summary>
+    ''' <summary>
+    ''' Lets the picture box finish loading, as the message loop does between a user's clicks: Mono's
+    ''' picture box loads in the background and refuses a new picture while the last one loads.
+    ''' </summary>
+    Private Sub Settle()
+        Dim loader = GetType(PictureBox).GetField("image_download", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim waited = Stopwatch.StartNew()
+        Do
+            Application.DoEvents()
+            Dim download = CType(loader.GetValue(Forms.Display.PicBox), Net.WebClient)
+            If download Is Nothing OrElse Not download.IsBusy OrElse waited.ElapsedMilliseconds > 5000 Then Exit Do
+        Loop
+    End Sub
+
+    ''' <summary>Lays out a USB mass storage drive and a hub the way Linux lists them, for the WMI stand-in.</summary>
     Protected Sub InsertDrive(ByVal serial As String)
         Dim device = Directory.CreateDirectory(Path.Combine(UsbFolder, "1-1")).FullName
         File.WriteAllText(Path.Combine(device, "idVendor"), "0781")
         File.WriteAllText(Path.Combine(device, "idProduct"), "5567")
         File.WriteAllText(Path.Combine(device, "serial"), serial)
         File.WriteAllText(Path.Combine(Directory.CreateDirectory(Path.Combine(UsbFolder, "1-1:1.0")).FullName, "bInterfaceClass"), "08")
+        Dim hub = Directory.CreateDirectory(Path.Combine(UsbFolder, "usb1")).FullName
+        File.WriteAllText(Path.Combine(hub, "idVendor"), "1d6b")
+        File.WriteAllText(Path.Combine(hub, "product"), "xHCI Host Controller")
     End Sub
 
     ''' <summary>Raises an event of a control or timer the way a user's click, move or tick does.</summary>
-    Protected Shared Sub Fire(ByVal target As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
+    Protected Sub Fire(ByVal target As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
         target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
             Invoke(target, {If(e, EventArgs.Empty)})
+        Settle()
     End Sub
 
-    Protected Shared Sub MovePointer(ByVal display As Display, ByVal x As Integer, ByVal y As Integer)
+    Protected Sub MovePointer(ByVal display As Display, ByVal x As Integer, ByVal y As Integer)
         Fire(display.PicBox, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
     End Sub
 

@@ -13,11 +13,6 @@ Public Class StartTest
         Assert.True(File.Exists(Path.Combine(DataFolder, "Settings.dll")))
         Assert.Equal(Path.GetFileName(Directory.GetFiles(PicturesFolder)(0)), ShownPicture(display))
         Assert.Equal(PictureBoxSizeMode.StretchImage, display.PicBox.SizeMode)
-        ' The picture box loads the picture in the background, and shows the logo until then.
-        Dim waited = Stopwatch.StartNew()
-        While display.PicBox.Image Is display.PicBox.InitialImage AndAlso waited.ElapsedMilliseconds < 5000
-            Application.DoEvents()
-        End While
         Assert.Equal(New Size(64, 48), display.PicBox.Image.Size)
     End Sub
 

@@ -41,8 +41,7 @@ Public Class ActivationTest
     <Fact>
     Public Sub AWrongSavedCodeLeavesDemoModeWhichDeletesCommentsLeftFromAnEarlierRun()
         InsertDrive("4c530001abc")
-        Dim comments = Directory.CreateDirectory(Path.Combine(DataFolder, "Comments", "a.png")).FullName
-        File.WriteAllText(Path.Combine(comments, "0.dll"), "120,45;Birthday")
+        WriteComment("a.png", 0, "120,45;Birthday")
         File.WriteAllText(Path.Combine(DataFolder, "AC.dll"), "WRONG-CODE")
 
         Start("a.png")

@@ -4,10 +4,6 @@ Imports Xunit
 Public Class BrowsingTest
     Inherits ProgramTest
 
-    Private Function PictureOrder() As String()
-        Return Directory.GetFiles(PicturesFolder).Select(Function(file) Path.GetFileName(file)).ToArray()
-    End Function
-
     <Fact>
     Public Sub NextFromTheLastShowsTheFirstAndBackFromTheFirstShowsTheLast()
         Dim display = Start("a.png", "b.png", "c.png")
@@ -50,7 +46,7 @@ Public Class BrowsingTest
     Public Sub DeleteRemovesTheShownPictureAndOnYesItsComments()
         Dim display = Start("a.png", "b.png")
         Dim picture = ShownPicture(display)
-        File.WriteAllText(Path.Combine(DataFolder, "Comments", picture, "0.dll"), "120,45;Birthday")
+        WriteComment(picture, 0, "120,45;Birthday")
 
         Using prompts As New Prompts("Yes", "OK", "Yes", "OK")
             Fire(display.StopLbl, "OnClick")

@@ -1,4 +1,3 @@
-Imports System.IO
 Imports Xunit
 
 Public Class ClosingTest
@@ -8,8 +7,7 @@ Public Class ClosingTest
     Public Sub ClosingInDemoModeDeletesEveryPicturesCommentsAndKeepsTheirFolders()
         Dim display = Start("a.png", "b.png")
         For Each picture In {"a.png", "b.png"}
-            Dim folder = Directory.CreateDirectory(Path.Combine(DataFolder, "Comments", picture)).FullName
-            File.WriteAllText(Path.Combine(folder, "0.dll"), "10,20;hello")
+            WriteComment(picture, 0, "10,20;hello")
         Next
 
         Using prompts As New Prompts("No")

@@ -9,7 +9,7 @@ Public Class CommentsTest
     Private Function StartWithComments(ParamArray comments As String()) As Display
         Dim display = Start("a.png")
         For n = 0 To comments.Length - 1
-            File.WriteAllText(Path.Combine(DataFolder, "Comments", "a.png", n & ".dll"), comments(n))
+            WriteComment("a.png", n, comments(n))
         Next
         SetWindowState(display, FormWindowState.Maximized)
         Return display

@@ -98,6 +98,16 @@ Public MustInherit Class ProgramTest
         Return display.PicBox.ImageLocation.Split("\"c, "/"c).Last()
     End Function
 
+    ''' <summary>The pictures in the order the program lists them.</summary>
+    Protected Function PictureOrder() As String()
+        Return Directory.GetFiles(PicturesFolder).Select(Function(file) Path.GetFileName(file)).ToArray()
+    End Function
+
+    Protected Sub WriteComment(ByVal picture As String, ByVal number As Integer, ByVal comment As String)
+        Dim folder = Directory.CreateDirectory(Path.Combine(DataFolder, "Comments", picture)).FullName
+        File.WriteAllText(Path.Combine(folder, number & ".dll"), comment)
+    End Sub
+
     Protected Function CommentFiles(ByVal picture As String) As String()
         Return Directory.GetFiles(Path.Combine(DataFolder, "Comments", picture))
     End Function

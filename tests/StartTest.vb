@@ -11,7 +11,7 @@ Public Class StartTest
         Assert.True(Directory.Exists(Path.Combine(DataFolder, "Comments")))
         Assert.True(File.Exists(Path.Combine(DataFolder, "List.dll")))
         Assert.True(File.Exists(Path.Combine(DataFolder, "Settings.dll")))
-        Assert.Equal(Path.GetFileName(Directory.GetFiles(PicturesFolder)(0)), ShownPicture(display))
+        Assert.Equal(PictureOrder()(0), ShownPicture(display))
         Assert.Equal(PictureBoxSizeMode.StretchImage, display.PicBox.SizeMode)
         Assert.Equal(New Size(64, 48), display.PicBox.Image.Size)
     End Sub

@@ -172,9 +172,9 @@ Public Class Display
         ClearBtns()
         If SSShow = True Then
             Index = ReadIndex()
-            ' A tick shows the picture at Curser and then moves Curser on, so Curser runs one
-            ' ahead of the picture shown. When it reaches Index it goes back to 0.
-            If Curser = Index And Index > 0 Then
+            ' A tick moves Curser on and then shows the picture at Curser, so Curser stays on the
+            ' picture shown. From the last picture it goes back to 0.
+            If Curser = Index - 1 And Index > 1 Then
                 Curser = 0
                 PicBox.SizeMode = PictureBoxSizeMode.StretchImage
                 If FilesList.Count > 0 Then
@@ -183,12 +183,12 @@ Public Class Display
                 
                 ReadComments()
                 CLbl.Visible = False
-            ElseIf FilesList.Count - 1 > 0 And Curser < Index Then
+            ElseIf FilesList.Count - 1 > 0 And Curser < Index - 1 Then
+                Curser = Curser + 1
                 If FilesList.Count > 0 Then
                     PicBox.ImageLocation = FilesList.Item(Curser).ToString
                 End If
 
-                Curser = Curser + 1
                 ReadComments()
                 CLbl.Visible = False
             End If
@@ -219,21 +219,21 @@ Public Class Display
                         MsgBox("Comments Deleted")
                     End If
                 End If
-            End If
-            Index = ReadIndex()
-            ' Curser steps back only from 2 or higher. A Curser of 0 or 1 resets to 0 and shows
-            ' the logo.
-            If Curser > 1 Then
-                Curser = Curser - 1
-                If FilesList.Count > 0 Then
-                    PicBox.ImageLocation = FilesList.Item(Curser).ToString
-                End If
-                
-            Else
-                Curser = 0
-                PicBox.SizeMode = PictureBoxSizeMode.CenterImage
-                PicBox.Image = PicBox.InitialImage
+                Index = ReadIndex()
+                ' After a removal, Curser steps back only from 2 or higher. A Curser of 0 or 1
+                ' resets to 0 and shows the logo.
+                If Curser > 1 Then
+                    Curser = Curser - 1
+                    If FilesList.Count > 0 Then
+                        PicBox.ImageLocation = FilesList.Item(Curser).ToString
+                    End If
+                    
+                Else
+                    Curser = 0
+                    PicBox.SizeMode = PictureBoxSizeMode.CenterImage
+                    PicBox.Image = PicBox.InitialImage
 
+                End If
             End If
 
         Catch ex As Exception

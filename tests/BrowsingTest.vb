@@ -37,14 +37,23 @@ Public Class BrowsingTest
             shown.Add(ShownPicture(display))
         Next
 
-        Assert.Equal({order(0), order(1), order(1), order(2), order(0)}, shown)
+        Assert.Equal({order(1), order(2), order(2), order(0), order(1)}, shown)
         display.SSI.Value = 3
         Assert.Equal(3000, display.SShow.Interval)
     End Sub
 
     <Fact>
     Public Sub DeleteRemovesTheShownPictureAndOnYesItsComments()
-        Dim display = Start("a.png", "b.png")
+        Dim display = Start("a.png", "b.png", "c.png")
+        Dim order = PictureOrder()
+        Fire(display.BackLbl, "OnClick")
+        Using New Prompts("No")
+            Fire(display.StopLbl, "OnClick")
+        End Using
+        Assert.Equal(order(2), ShownPicture(display))
+
+        Fire(display.PlayLbl, "OnClick")
+        Fire(display.SShow, "OnTick")
         Dim picture = ShownPicture(display)
         WriteComment(picture, 0, "120,45;Birthday")
 
@@ -54,7 +63,7 @@ Public Class BrowsingTest
             Assert.StartsWith("Do You Want To Delete Comments ?", prompts.Shown(2))
         End Using
 
-        Assert.False(File.Exists(Path.Combine(PicturesFolder, picture)))
+        Assert.Equal(order.Where(Function(name) name <> picture), PictureOrder())
         Assert.False(Directory.Exists(Path.Combine(DataFolder, "Comments", picture)))
     End Sub
 

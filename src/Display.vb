@@ -262,8 +262,8 @@ Public Class Display
                 If Xcoord > (BoxX - BoxL) And Xcoord < (BoxX + BoxL) And Ycoord > (BoxY - BoxL) And Ycoord < (BoxY + BoxL) Then
 
 
-                    ' Only the text after the last semicolon is shown.
-                    str = CommentBox.Item(i).ToString.Remove(0, CommentBox.Item(i).ToString.LastIndexOf(";") + 1)
+                    ' The text is all that follows the first semicolon, which ends the position.
+                    str = CommentBox.Item(i).ToString.Remove(0, CommentBox.Item(i).ToString.IndexOf(";") + 1)
 
                     ' The label is placed at the stored point. Edit and Delete later find the
                     ' comment from this label's location.
@@ -296,13 +296,15 @@ Public Class Display
             System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\Data\Comments\" & FName & "\")
         End If
         ReadComments()
-        ' InputBox returns an empty string on Cancel, so an empty text is still written.
+        ' InputBox returns an empty string on Cancel, and then no comment is written.
         CommentStr = InputBox("Add Your Comments", "Comments", "No Comments Added")
 
         ' Each comment is its own file, named after the CommentIndex value from the ReadComments
         ' just above.
         ff = My.Application.Info.DirectoryPath & "\Data\Comments\" & FName & "\" & CommentIndex & ".dll"
-        System.IO.File.WriteAllText(ff, Xp & "," & Yp & ";" & CommentStr)
+        If CommentStr <> "" Then
+            System.IO.File.WriteAllText(ff, Xp & "," & Yp & ";" & CommentStr)
+        End If
 
         ReadComments()
         ' The return value is always 0, and the caller ignores it.
@@ -364,7 +366,7 @@ Public Class Display
 
                     BoxL = 20
 
-                    str = CommentBox.Item(i).ToString.Remove(0, CommentBox.Item(i).ToString.LastIndexOf(";") + 1)
+                    str = CommentBox.Item(i).ToString.Remove(0, CommentBox.Item(i).ToString.IndexOf(";") + 1)
 
                     CLbl.Left = BoxX
                     CLbl.Top = BoxY
@@ -386,7 +388,7 @@ Public Class Display
 
                     BoxL = 20
 
-                    str = CommentBox.Item(i).ToString.Remove(0, CommentBox.Item(i).ToString.LastIndexOf(";") + 1)
+                    str = CommentBox.Item(i).ToString.Remove(0, CommentBox.Item(i).ToString.IndexOf(";") + 1)
 
                     CLbl.Left = BoxX
                     CLbl.Top = BoxY

@@ -194,9 +194,9 @@ Module Module1
         If Directory.Exists(My.Application.Info.DirectoryPath & "\Data\Comments\" & FName & "\") Then
             For Each obj In Directory.GetFiles(My.Application.Info.DirectoryPath & "\Data\Comments\" & FName & "\")
                 str = File.ReadAllText(obj.ToString)
-                ' Comment files hold "x,y;text", and matching is on that prefix. Every matching
-                ' file is deleted.
-                If str.StartsWith(xpos.ToString & "," & ypos.ToString) Then
+                ' Comment files hold "x,y;text", and matching is on the "x,y;" prefix. Every
+                ' matching file is deleted.
+                If str.StartsWith(xpos.ToString & "," & ypos.ToString & ";") Then
                     File.Delete(obj.ToString)
                     Display.CLbl.Visible = False
                     MsgBox("Comment Deleted")
@@ -215,13 +215,15 @@ Module Module1
         If Directory.Exists(My.Application.Info.DirectoryPath & "\Data\Comments\" & FName & "\") Then
             For Each obj In Directory.GetFiles(My.Application.Info.DirectoryPath & "\Data\Comments\" & FName & "\")
                 str = File.ReadAllText(obj.ToString)
-                ' Every file that matches is rewritten in the same "x,y;text" format, with the
-                ' trimmed input.
-                If str.StartsWith(xpos.ToString & "," & ypos.ToString) Then
+                ' Every file that matches "x,y;" is rewritten in the same "x,y;text" format, with
+                ' the trimmed input. An empty input, as Cancel gives, leaves it as it is.
+                If str.StartsWith(xpos.ToString & "," & ypos.ToString & ";") Then
                     CommentStr = Trim(InputBox("Enter Comment New Text"))
-                    File.WriteAllText(obj.ToString, xpos.ToString & "," & ypos.ToString & ";" & CommentStr)
-                    Display.CLbl.Visible = False
-                    MsgBox("Comment Updated")
+                    If CommentStr <> "" Then
+                        File.WriteAllText(obj.ToString, xpos.ToString & "," & ypos.ToString & ";" & CommentStr)
+                        Display.CLbl.Visible = False
+                        MsgBox("Comment Updated")
+                    End If
                 End If
             Next
         End If

@@ -64,24 +64,24 @@ Public Class CommentsTest
 
     <Fact>
     Public Sub EditAndDeleteWorkOnTheBubbleShown()
-        Dim display = StartWithComments("120,45;Birthday")
+        Dim display = StartWithComments("120,4;Birthday", "120,45;Beach")
         Using prompts As New Prompts("OK", "OK")
             Fire(display.EditCBtn, "OnClick")
             Fire(display.DelCBtn, "OnClick")
             Assert.All(prompts.Shown, Sub(text) Assert.StartsWith("Please click on the comments bubble", text))
         End Using
 
-        MovePointer(display, 120, 45)
+        MovePointer(display, 120, 4)
         Fire(display.PicBox, "OnClick")
         Using New Prompts("Party", "OK")
             Fire(display.EditCBtn, "OnClick")
         End Using
-        Assert.Equal("120,45;Party", File.ReadAllText(Path.Combine(DataFolder, "Comments", "a.png", "0.dll")))
+        Assert.Equal({"120,4;Party", "120,45;Beach"}, CommentFiles("a.png").Select(Function(comment) File.ReadAllText(comment)).OrderBy(Function(text) text))
 
         Fire(display.PicBox, "OnClick")
         Using New Prompts("OK")
             Fire(display.DelCBtn, "OnClick")
         End Using
-        Assert.Empty(CommentFiles("a.png"))
+        Assert.Equal("120,45;Beach", File.ReadAllText(Assert.Single(CommentFiles("a.png"))))
     End Sub
 End Class

@@ -64,8 +64,7 @@ Public Class Display
     End Sub
 
     Private Sub Display_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim transparent As Color
-        TransparencyKey = transparent
+        TransparencyKey = Color.Empty
         LoadDir()
         ' Validation runs again after GetUSBSerial, and CheckDemo comes after that second call.
         ValidateF(Trim(ActivateForm.HSTB.Text))
@@ -285,7 +284,7 @@ Public Class Display
 
 
     Function Box(ByVal Xp As Integer, ByVal Yp As Integer)
-        Dim ff As String
+        Dim commentFile As String
         Try
             FName = PicBox.ImageLocation.ToString.Remove(0, PicBox.ImageLocation.ToString.LastIndexOf("\"))
         Catch ex As Exception
@@ -301,9 +300,9 @@ Public Class Display
 
         ' Each comment is its own file, named after the CommentIndex value from the ReadComments
         ' just above.
-        ff = My.Application.Info.DirectoryPath & "\Data\Comments\" & FName & "\" & CommentIndex & ".dll"
+        commentFile = My.Application.Info.DirectoryPath & "\Data\Comments\" & FName & "\" & CommentIndex & ".dll"
         If CommentStr <> "" Then
-            System.IO.File.WriteAllText(ff, Xp & "," & Yp & ";" & CommentStr)
+            System.IO.File.WriteAllText(commentFile, Xp & "," & Yp & ";" & CommentStr)
         End If
 
         ReadComments()

@@ -3,7 +3,7 @@ Public Class Display
     Private Sub SSI_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SSI.ValueChanged
         ' The spinner counts seconds and the timer wants milliseconds, so a value of 5 gives 5000
         ' ms. The spinner's 1 to 1000 range gives 1000 to 1,000,000 ms.
-        SShow.Interval = Val(SSI.Value) * 1000
+        SShow.Interval = SSI.Value * 1000
     End Sub
 
     Private Sub AddLbl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddLbl.Click

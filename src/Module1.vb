@@ -133,7 +133,7 @@ Module Module1
         For Each obj In Directory.GetFiles(PicD)
             ' InStr returns 0 when there is no match, so this skips any path containing
             ' "Thumbs.db" in any letter case. Index ends equal to FilesList.Count.
-            If Val(InStr(obj.ToString, "Thumbs.db", CompareMethod.Text)) < 1 Then
+            If InStr(obj.ToString, "Thumbs.db", CompareMethod.Text) < 1 Then
                 FilesList.Add(obj.ToString)
                 Index += 1
             End If

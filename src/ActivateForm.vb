@@ -66,10 +66,10 @@ Public Class ActivateForm
     End Sub
 
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
-        Shell("c:/program files/internet explorer/iexplore.exe http://www.dralevio.com/faq-and-support/usb-picture-tags-support-blog/", 2)
+        Shell("c:/program files/internet explorer/iexplore.exe http://www.dralevio.com/faq-and-support/usb-picture-tags-support-blog/", AppWinStyle.MinimizedFocus)
     End Sub
 
     Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
-        Shell("c:/program files/internet explorer/iexplore.exe http://www.dralevio.com/software-downloads/usb-picture-tags/buy-usb-picture-tags/", 2)
+        Shell("c:/program files/internet explorer/iexplore.exe http://www.dralevio.com/software-downloads/usb-picture-tags/buy-usb-picture-tags/", AppWinStyle.MinimizedFocus)
     End Sub
 End Class
